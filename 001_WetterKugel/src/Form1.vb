@@ -96,7 +96,7 @@ Public Class Form1
         x19 = Replace(x19, " Weather", "")
         x12 = InStr(x19, "-")
         xseparator = Mid(x19, x12 + 1, 1)
-        x19 = Mid(x19, 1, x12) & UCase(xseparator) & Mid(x19, x12 + 2, Len(x19) - x12 - 2)
+        x19 = Mid(x19, 1, x12) & UCase(xseparator) & Mid(x19, x12 + 2, Len(x19) - x12 - 1)
         If Sprache = 0 Then
             Label9.Text = "Stadt: " + x19 + x
             Label9.Text += "Letzte Aktualisierung: " & System.IO.File.GetLastWriteTime(datei) & x
@@ -321,7 +321,7 @@ Public Class Form1
             ibr = ix + ((PictureBox1.Width * n) / 5)
             y = PictureBox1.Height
             xy = Int(x5(n) - 900) * PictureBox1.Height / 110 * y2 * -1
-            g1.FillRectangle(farbe1, CInt(ibr), CInt(y), CInt(xs), CInt(xy))
+            g1.FillRectangle(farbe1, CInt(ibr), CInt(y + xy), CInt(xs), CInt(-xy))
             For n1 = PictureBox1.Height To 0 Step x1
                 g1.DrawLine(pen1, CInt(ibr), CInt(n1), CInt(ibr + xs), CInt(n1))
             Next

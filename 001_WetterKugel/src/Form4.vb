@@ -318,7 +318,7 @@ Public Class Form4
 
         ' Ballon
         If sx6 = True Then
-            bmpImage = New Bitmap(Pfad & "ballon.gif")
+            bmpImage = New Bitmap(CStr(Pfad & "ballon.gif"))
             myimage = bmpImage
 
             ' Balloon y = (230 - (baro - 900)) * z. 900 mb puts it at 230, 1000 at 130 and 1100 at
@@ -330,7 +330,7 @@ Public Class Form4
             g.DrawImage(myimage, New Rectangle(abstand, kx, 15 * z, 20 * z), 0, 0, myimage.Width, myimage.Height, GraphicsUnit.Pixel, ia)
         End If
         ' Kompass einfügen
-        mywind = New Bitmap(Pfad & "kompass.gif")
+        mywind = New Bitmap(CStr(Pfad & "kompass.gif"))
         myimage = mywind
 
         abstand = PictureBox1.Width - (32 * z)

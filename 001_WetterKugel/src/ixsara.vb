@@ -233,9 +233,9 @@ Sub readSprache() 'setzt Variable auf 0 = Deutsch oder 1 = Englisch
 End Sub
 Function apath() 'beschafft den aktuellen Dateipfade
     Dim v, x As Object
-    x = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().GetName.CodeBase)
-    ' Always ends with a backslash, so callers can append file names directly.
-    If Mid(x, Len(x)) <> "\" Then v = x & "\" Else v = x
+    x = System.IO.Path.GetDirectoryName(New Uri(System.Reflection.Assembly.GetExecutingAssembly().GetName.CodeBase).LocalPath)
+    ' Always ends with the platform's separator, so callers can append file names directly.
+    If Mid(x, Len(x)) <> System.IO.Path.DirectorySeparatorChar Then v = x & System.IO.Path.DirectorySeparatorChar Else v = x
     Pfad = v
     Return v
 End Function

@@ -4,7 +4,7 @@ Imports System.Net
 Imports System.Text
 
 Module wetter
-    Public lx1 As System.Windows.Forms.ListBox
+    Public lx1 As New System.Windows.Forms.ListBox
     Public Sub loadxml() ' lädt die xml datei
 
         On Error Resume Next
@@ -315,8 +315,8 @@ Module wetter
         Dim ldatei As Object = Pfad & "Luftdruck.dat"
         Dim wert As System.IO.StreamReader = System.IO.File.OpenText(ldatei)
 
-        ' lx1 serves as the list storage and must be assigned before this runs. The file holds at
-        ' most five readings, oldest first, and empty lines are skipped.
+        ' lx1 serves as the list storage: the module's own, or Form1's list once Form1 hands it on.
+        ' The file holds at most five readings, oldest first, and empty lines are skipped.
         lx1.Items.Clear()
         For xdatei = 0 To 4
             Dim lx As Object = ""
@@ -335,6 +335,8 @@ Module wetter
         Next xdatei
         datei.Flush()    'wird benötigt, wenn es nicht regelmäßig geschlossen wird
         datei.Close()
+        ' The reading is kept once: a later reread of the same feed adds nothing.
+        save = False
 
     End Sub
     Public Sub xmls(ByRef eng, ByRef deu, ByRef b, ByRef s)
@@ -404,15 +406,15 @@ Module wetter
         ' If either marker is absent, the result is an empty string.
         If pos1 <= 0 Or pos2 <= 0 Then x = ""
         ' Every extracted field passes through temperatur, so any °F or °C value is converted to
-        ' the unit chosen by c1.
+        ' the unit chosen by c2.
         x = temperatur(x)
         cut = x
     End Function
     Public Function temperatur(ByVal x)
         If InStr(x, "°F") <> 0 Then
-            If c1 = 0 Then
+            If c2 = 0 Then
                 Dim h As Object = Mid(x, 1, Len(x) - 2)
-                ' With c1 = 0, Fahrenheit becomes Celsius, e.g. "50°F" gives (50 - 32) * 5 / 9 =
+                ' With c2 = 0, Fahrenheit becomes Celsius, e.g. "50°F" gives (50 - 32) * 5 / 9 =
                 ' 10, so "10°C". Int rounds down, so -3.3 becomes -4.
                 x = Int((((h - 32) * 5) / 9)) & "°C"
             Else
@@ -421,10 +423,10 @@ Module wetter
         End If
 
         If InStr(x, "°C") <> 0 Then
-            If c1 = 1 Then
+            If c2 = 1 Then
                 Dim h As Object = Mid(x, 1, Len(x) - 2)
-                ' With c1 = 1, Celsius becomes Fahrenheit, e.g. "20°C" gives 20 * 9 / 5 + 32 = 68,
-                ' so "68°F". A value converted just above is never converted back, because c1
+                ' With c2 = 1, Celsius becomes Fahrenheit, e.g. "20°C" gives 20 * 9 / 5 + 32 = 68,
+                ' so "68°F". A value converted just above is never converted back, because c2
                 ' cannot be both 0 and 1.
                 x = Int(((h * 9) / 5) + 32) & "°F"
             Else
