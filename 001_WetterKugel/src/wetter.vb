@@ -385,7 +385,7 @@ Module wetter
     Public Function luftinmb(ByVal x)
         If InStr(x, " in.") <> 0 Then
             Dim h As Object = Mid(x, 1, Len(x) - 4)
-            h = Replace(h, ".", ",", CompareMethod.Binary)
+            h = Replace(h, ".", ",", Compare:=CompareMethod.Binary)
             ' Example: "29.92 in." loses its last four characters to "29.92", becomes "29,92", and
             ' 29.92 * 33.85 = 1012.79 truncates to "1012 mb". The text-to-number step follows the
             ' current culture, which the comma form is written for. Values without " in." pass
