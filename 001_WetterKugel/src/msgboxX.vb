@@ -9,6 +9,7 @@ Public Class msgboxX
         TextBox1.Text = mbText
         MyBase.Show()
         Me.Activate()
+        TextBox1.Select(0, 0)
     End Sub
 
     Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
