@@ -23,6 +23,7 @@ Public Class FensterTests
     Public Sub More_data_lists_the_values_the_schedule_the_chart_and_the_moon()
         Anfang("x" & vbCrLf & "0" & vbCrLf & "0" & vbCrLf & "False" & vbCrLf & "06:00" & vbCrLf & "22:00" & vbCrLf & "True" & vbCrLf & "True")
         LetzterFeed()
+        Shareware.Share = True ' as Form4 sets it before Form1 opens
         Dim f As New Form1
         Dim titel = Quittiert(Sub() f.Show())
         Assert.Contains("Demo...", titel)
@@ -55,11 +56,15 @@ Public Class FensterTests
     End Sub
 
     <Fact>
-    Public Sub Info_stays_the_Demo()
+    Public Sub Info_stays_the_Demo_and_dates_the_program_file()
         Anfang()
+        app = "Wetterkugel" : ver = "1.3" : exe = "wetterkugel.exe" ' as Sub main sets them
         Shareware.Share = True
         Programminfo()
-        Assert.EndsWith(" [Demo]", File.ReadAllLines(Pfad & "About.ini")(0))
+        Dim zeilen = File.ReadAllLines(Pfad & "About.ini")
+        Assert.Equal("Wetterkugel [Demo]", zeilen(0))
+        Assert.Equal("1.3 Time: " & File.GetCreationTime(Pfad & "wetterkugel.exe").ToShortDateString(), zeilen(1))
+        Assert.DoesNotContain("1601", zeilen(1))
     End Sub
 
     <Fact>
