@@ -8,7 +8,7 @@ Public Class KalenderTests
 
     Private Sub Leer()
         Anfang()
-        File.Delete(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Kalender.txt"))
+        File.Delete(Pfad & "Kalender.txt")
     End Sub
 
     <Fact>
@@ -67,7 +67,7 @@ Public Class KalenderTests
         Kalenderset.pOutlook.setNeu(4, beginn, beginn)
         Assert.Equal("New...", Alle().Single().Subject)
         Assert.Equal(beginn.AddHours(1), Alle().Single().End)
-        Dim zeilen = File.ReadAllLines(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Kalender.txt"))
+        Dim zeilen = File.ReadAllLines(Pfad & "Kalender.txt")
         Assert.Equal({"Appointment", "Task", "Contact"}, zeilen.Select(Function(z) z.Split(ControlChars.Tab)(0)))
         Assert.Contains("FileAs=New...", zeilen(2))
     End Sub
