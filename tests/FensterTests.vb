@@ -17,6 +17,10 @@ Public Class FensterTests
         Assert.Equal("Overcast", bez)
         Assert.EndsWith("wetterkugel-wolken-" & If(Now.Hour >= 22 Or Now.Hour <= 6, "nacht-", "") & "240.jpg", sfile)
         f.Close()
+        ' This week's phase has passed and the next week has none: the days count from the last
+        ' full moon, 12 December 2027.
+        Assert.Equal(Pfad & "mond17.gif", AmTag("2027-12-29 12:00", "Form4"))
+        Assert.Equal(#4/18/2076#, osterMond(2076))
     End Sub
 
     <Fact>
@@ -36,7 +40,9 @@ Public Class FensterTests
         Dim chart = CType(f.PictureBox1.Image, Bitmap)
         Assert.Equal(color2.ToArgb(), chart.GetPixel(8, chart.Height - 2).ToArgb())
         Assert.Equal(color1.ToArgb(), chart.GetPixel(8, 2).ToArgb())
+        Assert.Equal(#4/18/2076#, f.osterMond(2076))
         f.Close()
+        Assert.EndsWith("Moon: No moonphase in this week.", AmTag("2027-12-29 12:00", "Form1"))
     End Sub
 
     <Fact>

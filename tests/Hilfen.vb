@@ -42,6 +42,35 @@ Module Hilfen
     End Sub
 
     ''' <summary>
+    ''' AmTag starts the test program with the part's name under faketime's clock. It prints what
+    ''' the part shows then: Form1's moon line, Form4's moon image, or whether Form4's clock timer
+    ''' drew the globe anew.
+    ''' </summary>
+    Sub Main(ByVal args() As String)
+        Pfad = apath()
+        readSprache()
+        lesen()
+        Select Case args(0)
+            Case "Form1"
+                Dim f As New Form1
+                f.mondphase()
+                Console.Write(f.Label9.Text)
+            Case "Form4"
+                Console.Write(mondphase2())
+            Case "Uhr"
+                Dim f As New Form4
+                f.GetType().GetMethod("Timer1_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f, EventArgs.Empty})
+                Console.Write(f.PictureBox1.Image IsNot Nothing)
+        End Select
+    End Sub
+
+    Function AmTag(ByVal zeit As String, ByVal teil As String) As String
+        Dim p = Process.Start(New ProcessStartInfo("faketime", "'" & zeit & "' mono WetterKugelTests.exe " & teil) With {.UseShellExecute = False, .RedirectStandardOutput = True, .WorkingDirectory = Pfad})
+        If Not p.WaitForExit(30000) Then p.Kill() : Return "hangs"
+        Return p.StandardOutput.ReadToEnd()
+    End Function
+
+    ''' <summary>
     ''' Runs the action and answers every message box it opens with OK; gives their titles.
     ''' </summary>
     Function Quittiert(ByVal aktion As Action) As List(Of String)

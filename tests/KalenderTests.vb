@@ -14,6 +14,9 @@ Public Class KalenderTests
     <Fact>
     Public Sub Kalenderset_books_at_s1s_hour_and_removes_the_earlier_reminder()
         Leer()
+        ' Without an hour in Wetter.ini nothing is booked.
+        Kalenderset.Module1.Main()
+        Assert.Empty(Alle())
         Kalenderset.pOutlook.setNeu(1, Now, Now.AddHours(1))
         Dim stunde = Now.Hour + 1
         Anfang("x" & vbCrLf & "0" & vbCrLf & "0" & vbCrLf & "False" & vbCrLf & Format(stunde Mod 24, "00"))
@@ -55,6 +58,10 @@ Public Class KalenderTests
         Assert.Equal(0, t(0).ReminderMinutesBeforeStart)
         ' Kalenderset finds what WetterKugel booked.
         Assert.Equal("Wetterkugel", Alle().Single().Subject)
+        ' A minute past the start hour the clock timer reloads the feed and draws the globe anew.
+        Anfang("x" & vbCrLf & "0" & vbCrLf & "0" & vbCrLf & "False" & vbCrLf & "07:00" & vbCrLf & "22:00" & vbCrLf & "True" & vbCrLf & "False")
+        File.Copy(Netz("rss.php"), Pfad & "wetter.xml", True)
+        Assert.Equal("True", AmTag("2026-12-16 07:01:02", "Uhr"))
     End Sub
 
     <Fact>

@@ -63,9 +63,11 @@ Public Class WetterTests
     <Fact>
     Public Sub Pressure_in_inches_becomes_millibars()
         Dim kultur = Thread.CurrentThread.CurrentCulture
-        Thread.CurrentThread.CurrentCulture = New CultureInfo("de-DE")
         Try
-            Assert.Equal("1012 mb", luftinmb("29.92 in."))
+            For Each name In {"de-DE", "en-US"}
+                Thread.CurrentThread.CurrentCulture = New CultureInfo(name)
+                Assert.Equal("1012 mb", luftinmb("29.92 in."))
+            Next
         Finally
             Thread.CurrentThread.CurrentCulture = kultur
         End Try

@@ -431,6 +431,9 @@ Public Class Form1
         n2 = "G"
 
 10:
+        ' Each search starts without a find, so a following week without a phase says so.
+        entdeckt = False
+        zeichen = Nothing
         n = -118.12
 20:
         ' Formatting to a short date and assigning back to Date drops the time of day, so the week
@@ -598,7 +601,8 @@ Public Class Form1
         Else
             Tagx = mondTage + sonnTage - 9
             If Tagx = 26 And mondTage = 28 And sonnTage = 6 And zyklus > 10 Then Tagx = 18
-            If Tagx = 26 Then Tagx = 19
+            ' April 26 becomes 19, the day after the full moon of April 18, so sonnTage is 0 there.
+            If Tagx = 26 Then Tagx = 19 : sonnTage = 0
             Monatx = 4
         End If
         Tagx = Tagx - sonnTage - 1

@@ -377,6 +377,9 @@ Public Class Form4
         gx1.DrawLine(p2, insetx, insety, lenx + insetx, leny + insety)
 
         gx1.FillEllipse(colorred, insetx - (2 * sx), insety - (2 * sx), 4 * sx, 4 * sx)
+        p2.Dispose()
+        colorred.Dispose()
+        colorgrey.Dispose()
     End Sub
 
     Private Sub MenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem6.Click
@@ -469,6 +472,7 @@ Public Class Form4
                     hinten(Me)
                     loadxml()
                     readxml2()
+                    pic()
                     ' Resetting nx makes the next automatic refresh a full period after this
                     ' reload.
                     nx = 0

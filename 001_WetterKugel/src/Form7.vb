@@ -117,7 +117,7 @@ Public Class Form7
                 Jpgname = "Nebel, Nachts"
                 enname = "Fog, Night"
             End If
-            Dim img As Bitmap
+            Dim img As Bitmap = Nothing
             img = New Bitmap(st)
             ImageList1.Images.Add(CType(img, Bitmap))
 
@@ -128,9 +128,8 @@ Public Class Form7
             End If
             temp.Text = Jpgname
 
-            ' Tile Y uses image Y-1, which holds only while the image list started empty and each
-            ' pass added exactly one image.
-            temp.ImageIndex = Y - 1
+            ' A tile shows the image its pass added, and none when its file could not be read.
+            If img IsNot Nothing Then temp.ImageIndex = ImageList1.Images.Count - 1
 
 
             ListView1.Items.Add(temp)

@@ -69,7 +69,8 @@ Public Class Form8
         On Error Resume Next
         mouse(11)
         ' Cleared first so that after a failed download Image stays Nothing and Button1_Click
-        ' skips saving.
+        ' skips saving. The map shown so far is let go, which frees temp.jpg for the new one.
+        If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
         PictureBox1.Image = Nothing
         PictureBox1.Visible = False
         ' The download blocks the UI thread, so the form is repainted first to show the hidden

@@ -45,6 +45,7 @@ Module mond
         a31dtage = "G"
 
 nowDATE:
+        mondDONE = False
         ' 4 × 29.53 = 118.12, so the scan starts four lunar cycles before the Easter full moon and
         ' then steps one cycle at a time.
         For i = -118.12 To 365 Step 29.53
@@ -54,7 +55,9 @@ nowDATE:
             p2 = FormatDateTime(DateAdd("h", (mondX + i) * 24, iOsterMondZeit), DateFormat.ShortDate)
             p3 = FormatDateTime(DateAdd("h", (mondX * 2 + i) * 24, iOsterMondZeit), DateFormat.ShortDate)
             p4 = FormatDateTime(DateAdd("h", (mondX * 3 + i) * 24, iOsterMondZeit), DateFormat.ShortDate)
-            datum = p1
+            ' datum keeps the last full moon that has come, so a week without a phase counts its
+            ' days from there.
+            If p1 <= Now() Then datum = p1
 
             'Wochen aktuell = selbe woche
             If (WocheX(p1) = xdatum) And (jahrX = p1.Year) Then
@@ -111,6 +114,7 @@ nowDATE:
                 Exit For
             End If
         Next
+        If mondDONE = True Then datum = p1
 
         If mondDONE = False Then
             If ixsara.Sprache = 0 Then
@@ -132,7 +136,8 @@ nowDATE:
         End If
 
 weiter5:
-        ' datum holds the last p1 checked. A day count of -3 becomes 25.
+        ' datum holds the full moon of the phase found, else the last one that has come. A day
+        ' count of -3 becomes 25.
         xdatum = DateDiff(DateInterval.Day, datum, Now())
         If xdatum < 0 Then
             xdatum = 28 + xdatum
@@ -218,7 +223,8 @@ weiter5:
         Else
             Dat = d + e - 9
             If Dat = 26 And d = 28 And e = 6 And a > 10 Then Dat = 18
-            If Dat = 26 Then Dat = 19
+            ' April 26 becomes 19, the day after the full moon of April 18, so e is 0 there.
+            If Dat = 26 Then Dat = 19 : e = 0
             x2 = 4
             'april
         End If

@@ -387,10 +387,9 @@ Module wetter
             Dim h As Object = Mid(x, 1, Len(x) - 4)
             h = Replace(h, ".", ",", Compare:=CompareMethod.Binary)
             ' Example: "29.92 in." loses its last four characters to "29.92", becomes "29,92", and
-            ' 29.92 * 33.85 = 1012.79 truncates to "1012 mb". The text-to-number step follows the
-            ' current culture, which the comma form is written for. Values without " in." pass
-            ' through unchanged.
-            luftinmb = Int(h * 33.85) & " mb"
+            ' 29.92 * 33.85 = 1012.79 truncates to "1012 mb". The comma form is read as German
+            ' text, whatever the current culture. Values without " in." pass through unchanged.
+            luftinmb = Int(Double.Parse(h, New System.Globalization.CultureInfo("de-DE")) * 33.85) & " mb"
         Else
             luftinmb = x
         End If

@@ -34,6 +34,8 @@ Module Module1
         ' Only the first two characters of s1 are used, as the hour. For example, "07" gives today
         ' at 07:00:00, and minutes are always zero.
         a = CDate(FormatDateTime(Now, DateFormat.ShortDate) & " " & Mid(s1, 1, 2) & ":00:00")
+        ' Without a readable hour there is no time to book.
+        If a = Nothing Then Exit Sub
         ' A passed hour moves the reminder to tomorrow. At 09:30 with hour 07, it is booked for
         ' the next day at 07:00.
         If a.Hour < datum.Hour Or (a.Hour = datum.Hour And a.Minute < datum.Minute) Then
