@@ -73,7 +73,8 @@ Sub kalenderset()
     xtime = Now
     Dim s As Date = FormatDateTime(Now, DateFormat.ShortDate) & " " & Mid(s1, 1, 2) & ":00:00"
     ' The alarm hour is the first two characters of s1. Once that hour's first minute is over,
-    ' the entry moves to tomorrow. Example: s1 "07" at 09:00 gives tomorrow 07:00, and at 06:30 gives today 07:00.
+    ' the entry moves to tomorrow. Example: s1 "07" at 09:00 gives tomorrow 07:00, and at 06:30
+    ' gives today 07:00.
     If s.Hour < xtime.Hour Or (s.Hour = xtime.Hour And s.Minute < xtime.Minute) Then xtime = DateAdd(DateInterval.Day, 1, Now)
     ' Subject and category are both the app name, so kalenderdelete can find this entry again.
     myAppt.Subject = app
