@@ -70,7 +70,7 @@ Public Class EinstellungenTests
         Assert.Equal({10L, 20L, 30L, 200L, 210L, 220L}, {cR, cG, cB, dR, dG, dB})
         Assert.Equal(Color.FromArgb(10, 20, 30), F1.BackColor)
         Assert.Equal(Color.FromArgb(200, 210, 220), F1.Controls(0).ForeColor)
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "001_WetterKugel", "src", "Daten", "color.ini"), Pfad & "color.ini", True)
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "WetterKugel", "Daten", "color.ini"), Pfad & "color.ini", True)
     End Sub
 
     <Fact>
