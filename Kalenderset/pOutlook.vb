@@ -12,7 +12,7 @@ Module pOutlook
 
         Dim betreff As String
         ' Sprache 0 selects the German placeholder; every other value gives the English one.
-        If talnotix402.Sprache = 0 Then
+        If ixsara.Sprache = 0 Then
             betreff = "Neu..."
         Else
             betreff = "New..."
