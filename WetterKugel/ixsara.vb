@@ -22,7 +22,7 @@ Module ixsara
     Public Declare Sub keybd_event Lib "Coredll.dll" (ByVal bVk As Byte, ByVal bScan As Byte, ByVal dwFlags As Integer, ByVal dwExtraInfo As Integer)
 
 Public Const MOUSEEVENTF_MOVE = 1
-Public Const MOUSEEVENTF_LEFTDOWN = 2
+Public Const KEYEVENTF_KEYUP = 2
 Public Const VK_OFF As Integer = 223
 Public Const SWP_NOSIZE As Integer = 1
 Public Const SWP_NOMOVE As Integer = 2
@@ -59,9 +59,9 @@ Sub schrift()
 End Sub
 
 Sub PowerOff()
-    ' Key down, then flag value 2, which sends the key release for the same key.
+    ' Key down, then key up for the same key.
     keybd_event(VK_OFF, 0, 0, 0)
-    keybd_event(VK_OFF, 0, MOUSEEVENTF_LEFTDOWN, 0)
+    keybd_event(VK_OFF, 0, KEYEVENTF_KEYUP, 0)
 End Sub
 
 Sub kalenderset()
