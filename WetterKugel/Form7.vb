@@ -119,7 +119,7 @@ Public Class Form7
             End If
             Dim img As Bitmap = Nothing
             img = New Bitmap(st)
-            ImageList1.Images.Add(CType(img, Bitmap))
+            ImageList1.Images.Add(img)
 
             Dim temp As New ListViewItem
             ' English captions only when Sprache is 1.

@@ -401,7 +401,7 @@ Module wetter
         Dim pos2 As Object = InStr(pos1, strx, str2)
         ' Returns the text between the first str1 and the next str2 after it. Example: "<b>5</b>"
         ' with "<b>" and "</b>" gives pos1 = 1, pos2 = 5, start 4, length 5 - 1 - 3 = 1, so "5".
-        Dim x As Object = Mid(strx, CInt(pos1 + Len(str1)), CInt(pos2 - pos1 - Len(str1)))
+        Dim x As Object = Mid(strx, pos1 + Len(str1), pos2 - pos1 - Len(str1))
         ' If either marker is absent, the result is an empty string.
         If pos1 <= 0 Or pos2 <= 0 Then x = ""
         ' Every extracted field passes through temperatur, so any °F or °C value is converted to
